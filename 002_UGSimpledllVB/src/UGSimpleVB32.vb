@@ -11,4 +11,8 @@ Module UGSimpleVB32
     Public Declare Function Gread Lib "C:\Program Files\LQElectronics\UGSimple\UGSimpleAPI\LQUGSimple_s.dll" Alias "#101" _
     (ByVal address As Integer) As String
 
+    Public Declare Function GfindVB Lib "C:\Program Files\LQElectronics\UGSimple\UGSimpleAPI\LQUGSimple_s.dll" () As String
+
+    Public Declare Function GetFWVersion Lib "C:\Program Files\LQElectronics\UGSimple\UGSimpleAPI\LQUGSimple_s.dll" () As Double
+
 End Module

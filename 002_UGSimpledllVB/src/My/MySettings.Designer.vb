@@ -40,4 +40,13 @@ Namespace My
             End Get
         End Property
     End Class
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+        Friend ReadOnly Property Settings() As Global.UGSimple_dll_VB.My.MySettings
+            Get
+                Return Global.UGSimple_dll_VB.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace
