@@ -91,10 +91,8 @@ Public Class UG01Tests
 
     <Fact>
     Sub ClosingAsksFirst()
-        Dim panel As UG01 = Nothing
         Dim texts = OnPanel({"5"},
-            Sub(opened)
-                panel = opened
+            Sub(panel)
                 panel.Close()
                 Assert.True(panel.Visible)
                 panel.Close()
