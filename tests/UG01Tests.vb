@@ -69,6 +69,11 @@ Public Class UG01Tests
                 panel.AddressNumber.Text = "11"
                 panel.guwrite.PerformClick()
                 Assert.EndsWith("11" & vbCrLf & vbCrLf & "Please fill in GPIB command ! " & vbCrLf & vbCrLf, panel.txtDataReceived.Text)
+                panel.AddressNumber.Text = "7"
+                panel.txtDataToSend.Text = "*IDN?"
+                panel.guwrite.PerformClick()
+                Assert.EndsWith("GPIB Command:  *IDN?   could not be sent to GPIB address 7" & vbCrLf & vbCrLf, panel.txtDataReceived.Text)
+                Assert.Equal("*IDN?", panel.txtDataToSend.Text)
             End Sub)
         Assert.Empty(texts)
     End Sub
@@ -119,6 +124,18 @@ Public Class UG01Tests
             End Sub)
         Assert.Equal({"No USB Connection! UGSimple Control Panel be closed!" & vbCrLf}, texts)
         Assert.False(stuck)
+        texts = OnPanel({"11"},
+            Sub(panel)
+                Ui.Bus()
+                Dim shown = panel.txtDataReceived.Text
+                panel.AddressNumber.Text = "11"
+                For Each button In {panel.guwrite, panel.guread}
+                    panel.txtDataToSend.Text = "*IDN?"
+                    button.PerformClick()
+                Next
+                Assert.Equal(shown, panel.txtDataReceived.Text)
+            End Sub)
+        Assert.Equal(Enumerable.Repeat("No USB Connection! UGSimple Control Panel be closed!" & vbCrLf, 2), texts)
     End Sub
 
     <Fact>

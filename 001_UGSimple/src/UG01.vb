@@ -55,7 +55,7 @@ Public Class UG01
             acount = 6
         End If
 
-        FWV()
+        If Not FWV() Then Exit Sub
 
         ' A first entry of -2 closes the panel, and a first entry of -1 means nothing answered on
         ' the bus.
@@ -102,7 +102,7 @@ Public Class UG01
 
 
     Private Sub guwrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles guwrite.Click
-        FWV()
+        If Not FWV() Then Exit Sub
         Dim len1num, len2num, num, err, txtlen As Integer
         Dim flagcr As Integer
         flagcr = 0
@@ -156,8 +156,8 @@ Public Class UG01
         Next
 
         If Not (txtDataToSend.Text = "") Then
-            ' Gwrite returns 0 when the command went out. On any other value nothing is logged,
-            ' but the command box is still cleared below.
+            ' Gwrite returns 0 when the command went out. On any other value the failure is logged
+            ' and the command stays in its box.
             err = Gwrite(address, txtDataToSend.Text)
             If err = 0 Then
                 With txtDataReceived
@@ -171,13 +171,19 @@ Public Class UG01
                     .AppendText(AddressNumber.Text + vbCrLf + vbCrLf)
                     .ScrollToCaret()
                 End With
+            Else
+                With txtDataReceived
+                    .SelectionColor = System.Drawing.Color.Black
+                    .AppendText("GPIB Command:  " + txtDataToSend.Text + "   could not be sent to GPIB address " + AddressNumber.Text + vbCrLf + vbCrLf)
+                    .ScrollToCaret()
+                End With
             End If
             If (flagcr = 1) Then
                 flagcr = 0
             Else
                 AddressNumber.Text = ""
             End If
-            txtDataToSend.Text = ""
+            If err = 0 Then txtDataToSend.Text = ""
         Else
             With txtDataReceived
                 .SelectionColor = System.Drawing.Color.Black
@@ -237,19 +243,22 @@ Public Class UG01
     Private Sub Label10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label10.Click
         AddressNumber.Text = Label10.Text
     End Sub
-    Private Sub FWV()
+    Private Function FWV() As Boolean
         Dim fwver As Double
         fwver = GetFWVersion()
-        ' Any firmware version other than exactly 1 is treated as no USB connection.
+        ' Any firmware version other than exactly 1 is treated as no USB connection, and the
+        ' caller stops.
         If fwver <> 1 Then
             MsgBox("No USB Connection! UGSimple Control Panel be closed!" + vbCrLf, MsgBoxStyle.OkOnly, "ZEPHYR TEST SYSTEMS - UG01")
             Application.ExitThread()
+            Return False
         End If
-    End Sub
+        Return True
+    End Function
     Private Sub guread_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles guread.Click
         Dim len1num, len2num, num, txtlen As Integer
         Dim resultstr As String = ""
-        FWV()
+        If Not FWV() Then Exit Sub
         If AddressNumber.Text = "" Then
             MsgBox("Input address is invalid!")
             Exit Sub
