@@ -5,26 +5,26 @@ Public Class Form1
     ''' open.
     ''' </summary>
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim lined As Integer
+        Dim address As Integer
         Dim rtn As Integer
         Dim retstr As String
 
-        ' Instrument address used by every write; the reads pass 11 directly and must match.
-        lined = 11
-        rtn = Gwrite(lined, "CONF:VOLT:DC")
+        ' Instrument address used by every write and read.
+        address = 11
+        rtn = Gwrite(address, "CONF:VOLT:DC")
         If rtn <> 0 Then
             MsgBox("Error Found!" & vbNewLine, MsgBoxStyle.OkOnly, "Sample Instruments Inc - USB devices")
             Exit Sub
         End If
 
         ' The query makes the meter produce a reading, which Gread then collects.
-        rtn = Gwrite(lined, "MEAS:VOLT:DC?")
+        rtn = Gwrite(address, "MEAS:VOLT:DC?")
         If rtn <> 0 Then
             MsgBox("Error Found!" & vbNewLine, MsgBoxStyle.OkOnly, "Sample Instruments Inc - USB devices")
             Exit Sub
         End If
 
-        retstr = Gread(11)
+        retstr = Gread(address)
 
         '10: is new line, the machine has already connected normally 
         If Asc(retstr(0)) = 10 Then
@@ -35,20 +35,20 @@ Public Class Form1
         End If
 
         ' Resistance repeats the voltage sequence of configure, query and read.
-        lined = 11
-        rtn = Gwrite(lined, "CONF:RESistance")
+        address = 11
+        rtn = Gwrite(address, "CONF:RESistance")
         If rtn <> 0 Then
             MsgBox("Error Found!" & vbNewLine, MsgBoxStyle.OkOnly, "Sample Instruments Inc - USB devices")
             Exit Sub
         End If
 
-        rtn = Gwrite(lined, "MEAS:RESistance?")
+        rtn = Gwrite(address, "MEAS:RESistance?")
         If rtn <> 0 Then
             MsgBox("Error Found!" & vbNewLine, MsgBoxStyle.OkOnly, "Sample Instruments Inc - USB devices")
             Exit Sub
         End If
 
-        retstr = Gread(11)
+        retstr = Gread(address)
 
         '10: is new line, the machine has already connected normally
         If Asc(retstr(0)) = 10 Then
