@@ -1,5 +1,5 @@
 Imports System.Math
-Imports System.globalization.CultureInfo
+Imports System.Globalization.CultureInfo
 Public Class UG01
     Private WithEvents serialPort As New IO.Ports.SerialPort
     Delegate Sub myDelegate()
@@ -77,7 +77,7 @@ Public Class UG01
         End With
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub UG01_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim a As Integer
         portc = "No connection!"
         txtDataToSend.CharacterCasing = CharacterCasing.Upper
