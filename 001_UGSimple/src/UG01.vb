@@ -8,47 +8,47 @@ Public Class UG01
     Dim resultf As Integer = 0
     Dim synerrf As Integer = 0
     Dim result As String
-    Dim t() As Integer
+    Dim addressList() As Integer
     ''' <summary>
     ''' Slots 1 to 5 hold the address labels and slot 0 is unused. Labelinit must run before find,
     ''' or the label loop meets empty slots.
     ''' </summary>
     Dim addrLabels(5) As Label
     Private Sub find()
-        Dim temp As Integer = 0
-        Dim acol, acount, address1 As Integer
+        Dim shifted As Integer = 0
+        Dim acol, acount, endPosition As Integer
         Dim finds As String = ""
         Dim finda As String
         Dim resultstr As String = ""
 
         finds = GfindVB()
         acount = Len(finds)
-        ReDim t(acount)
-        t(0) = 1
+        ReDim addressList(acount)
+        addressList(0) = 1
         For acol = 1 To acount
             ' A character 21 above "0" switches every later entry to be read from the following
             ' character. That character itself never becomes an address.
             If (Asc(finds.Chars(acol - 1)) - 48 = 21) Then
-                temp = 1
+                shifted = 1
             End If
-            If (temp = 0) Then
+            If (shifted = 0) Then
                 ' Each address is one character offset from "0", so a character with code 60 gives
                 ' address 12.
-                t(acol) = Asc(finds.Chars(acol - 1)) - 48
+                addressList(acol) = Asc(finds.Chars(acol - 1)) - 48
             Else
-                t(acol) = Asc(finds.Chars(acol)) - 48
+                addressList(acol) = Asc(finds.Chars(acol)) - 48
             End If
             ' A value of -1 ends the list. Setting acol to acount makes Next leave the loop, and
-            ' address1 keeps the end position.
-            If t(acol) = -1 Then
-                address1 = acol
+            ' endPosition keeps where it stood.
+            If addressList(acol) = -1 Then
+                endPosition = acol
                 acol = acount
             End If
         Next
 
         ' Only the entries before the end mark are addresses, so an end mark at position 4 fills
-        ' three labels. With no end mark, address1 stays 0 and no label is filled.
-        acount = address1
+        ' three labels. With no end mark, endPosition stays 0 and no label is filled.
+        acount = endPosition
 
         ' The cap at 6 stops the label loop at addrLabels(5), the last slot.
         If acount > 6 Then
@@ -59,14 +59,14 @@ Public Class UG01
 
         ' A first entry of -2 closes the panel, and a first entry of -1 means nothing answered on
         ' the bus.
-        If (t(1) = -2) Then
+        If (addressList(1) = -2) Then
             Application.ExitThread()
-        ElseIf (t(1) = -1) Then
+        ElseIf (addressList(1) = -1) Then
             resultstr = "No equipment with GPIB is attached."
         Else
             For acol = 1 To acount - 1
-                addrLabels(acol).Text = t(acol)
-                finda = "Equipment with GPIB Address : " + t(acol).ToString + "   is attached. " + vbCrLf
+                addrLabels(acol).Text = addressList(acol)
+                finda = "Equipment with GPIB Address : " + addressList(acol).ToString + "   is attached. " + vbCrLf
                 resultstr = resultstr + finda
             Next acol
         End If
