@@ -18,7 +18,6 @@ Public Class UG01
         Dim shifted As Integer = 0
         Dim acol, acount, endPosition As Integer
         Dim finds As String = ""
-        Dim finda As String
         Dim resultstr As String = ""
 
         finds = GfindVB()
@@ -66,8 +65,7 @@ Public Class UG01
         Else
             For acol = 1 To acount - 1
                 addrLabels(acol).Text = addressList(acol)
-                finda = "Equipment with GPIB Address : " + addressList(acol).ToString + "   is attached. " + vbCrLf
-                resultstr = resultstr + finda
+                resultstr = resultstr + "Equipment with GPIB Address : " + addressList(acol).ToString + "   is attached. " + vbCrLf
             Next acol
         End If
         With txtDataReceived
@@ -143,8 +141,7 @@ Public Class UG01
             End If
         End If
         ' The checks above leave only one or two digits, so this conversion does not fail.
-        num = AddressNumber.Text
-        address = num
+        address = AddressNumber.Text
         txtDataToSend.CharacterCasing = CharacterCasing.Upper
         txtlen = Len(txtDataToSend.Text)
         ' A "?" in the command marks a query, and then the address is kept for the following Data
@@ -244,11 +241,9 @@ Public Class UG01
         AddressNumber.Text = Label10.Text
     End Sub
     Private Function FWV() As Boolean
-        Dim fwver As Double
-        fwver = GetFWVersion()
         ' Any firmware version other than exactly 1 is treated as no USB connection, and the
         ' caller stops.
-        If fwver <> 1 Then
+        If GetFWVersion() <> 1 Then
             MsgBox("No USB Connection! UGSimple Control Panel be closed!" + vbCrLf, MsgBoxStyle.OkOnly, "ZEPHYR TEST SYSTEMS - UG01")
             Application.ExitThread()
             Return False
@@ -294,8 +289,7 @@ Public Class UG01
                 Exit Sub
             End If
         End If
-        num = AddressNumber.Text
-        address = num
+        address = AddressNumber.Text
 
         resultstr = Gread(address)
 
